@@ -27,7 +27,7 @@ Public Class Form1
     Public msgConditions As ArrayList
     Public impDates As ArrayList
     Public excelDays() As cellInfo
-    Public isItFirst As Boolean
+    Public isItFirst As Boolean = True
     Public madeNewMonthEntry As Boolean
     Public keepDatesSynced As Boolean
     Public extraRows As Integer
@@ -37,15 +37,15 @@ Public Class Form1
     Private excelApp As Excel.Application
     Private w As Excel.Workbook
     Private sheet As Excel.Worksheet
-    Public dataFileName As String
+    Public dataFileName As String = "Data/data.txt"
     Public islamicEventsFileName As String
 
     Private Sub Form1_Load1(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim s As String
         For Each s In System.IO.Directory.GetFiles("Data")
-            ' Keeps only the file name; comboEventsFile_SelectedIndexChanged puts "Data\" back in
+            ' Keeps only the file name; comboEventsFile_SelectedIndexChanged puts "Data/" back in
             ' front. "Data" is resolved against the current working directory.
-            s = s.Substring(s.LastIndexOf("\") + 1)
+            s = s.Substring(s.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             comboEventsFile.Items.Add(s)
         Next
 
@@ -315,7 +315,7 @@ Public Class Form1
     End Sub
 
     Private Sub comboEventsFile_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles comboEventsFile.SelectedIndexChanged
-        islamicEventsFileName = "Data\" + comboEventsFile.Text
+        islamicEventsFileName = "Data/" + comboEventsFile.Text
         Form3.dataFileName = islamicEventsFileName
         loadAllImportantDates()
     End Sub
@@ -416,10 +416,13 @@ Public Class Form1
         strWebsiteTodayInIslamic = m.Value.Trim()
         strTodayInIslamic = Me.changeToMySpelling(strWebsiteTodayInIslamic)
         ' Only the first successful read resets the form to today. Later reloads, such as choosing
-        ' another events file, keep the position the user moved to.
+        ' another events file, keep the position the user moved to; setIslamicmonths emptied the
+        ' month list, so the Islamic controls are shown again.
         If isItFirst Then
             getToday()
             isItFirst = False
+        Else
+            updateIDate()
         End If
     End Sub
 

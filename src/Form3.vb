@@ -2,9 +2,9 @@ Imports System.IO
 
 Public Class Form3
 
-    Public dataFileName As String = "Data\data.txt"
-    Public islamicEventsFileName As String = "Data\islamic-events.txt"
-    Public islamicEventsFileName_default As String = "Data\islamic-events (default).txt"
+    Public dataFileName As String = "Data/data.txt"
+    Public islamicEventsFileName As String = "Data/islamic-events.txt"
+    Public islamicEventsFileName_default As String = "Data/islamic-events (default).txt"
 
 
     Private Sub btnDone_Click(sender As Object, e As EventArgs) Handles btnDone.Click

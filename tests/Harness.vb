@@ -1,0 +1,65 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs a test's body the way the program joins its forms: on a thread of its own, so that My.Forms
+''' gives it new default instances, in a working folder holding a copy of the Data files, with the
+''' date page served by stubs/DateSite through http_proxy.
+''' </summary>
+Public Module Harness
+    Private ReadOnly sitePort As Integer = StartDateSite()
+
+    Private Function StartDateSite() As Integer
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim site As New Thread(Sub() DateSite.DateSite.Main({port.ToString()})) With {.IsBackground = True}
+        site.Start()
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port.ToString())
+        Return port
+    End Function
+
+    Friend Function Forms() As Global.islamicDates.My.MyProject.MyForms
+        Return Global.islamicDates.My.MyProject.Forms
+    End Function
+
+    ''' <summary>
+    ''' Shows Form1, as the program starts it, and waits until its page load has finished.
+    ''' </summary>
+    Public Function StartForm1() As Form1
+        Dim f As Form1 = Forms().Form1
+        f.Show()
+        Do
+            Application.DoEvents()
+        Loop While f.BackgroundWorker1.IsBusy
+        Return f
+    End Function
+
+    Public Sub Run(body As Action)
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "Data"))
+        For Each file As String In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data"))
+            IO.File.Copy(file, IO.Path.Combine(folder, "Data", IO.Path.GetFileName(file)))
+        Next
+        Dim failure As Exception = Nothing
+        Dim worker As New Thread(
+            Sub()
+                Environment.CurrentDirectory = folder
+                Try
+                    body()
+                Catch ex As Exception
+                    failure = ex
+                Finally
+                    For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        form.Dispose()
+                    Next
+                End Try
+            End Sub)
+        worker.SetApartmentState(ApartmentState.STA)
+        worker.Start()
+        worker.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+End Module
