@@ -26,7 +26,7 @@ Public Class Form1
     Public boolConditions As ArrayList
     Public msgConditions As ArrayList
     Public impDates As ArrayList
-    Public excelDays() As cellInfo
+    Public excelDays(31) As cellInfo
     Public isItFirst As Boolean = True
     Public madeNewMonthEntry As Boolean
     Public keepDatesSynced As Boolean

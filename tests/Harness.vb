@@ -3,12 +3,13 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs a test's body the way the program joins its forms: on a thread of its own, so that My.Forms
-''' gives it new default instances, in a working folder holding a copy of the Data files, with the
-''' date page served by stubs/DateSite through http_proxy.
+''' Runs a test's body the way the program joins its forms, in a working folder holding a copy of the
+''' Data files, with the date page served by stubs/DateSite through http_proxy.
 ''' </summary>
 Public Module Harness
     Private ReadOnly sitePort As Integer = StartDateSite()
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly uiThread As Thread = StartUiThread()
 
     Private Function StartDateSite() As Integer
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
@@ -19,6 +20,23 @@ Public Module Harness
         site.Start()
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port.ToString())
         Return port
+    End Function
+
+    ''' <summary>
+    ''' Mono's WinForms keeps some state with the first thread that uses it, so every test's forms
+    ''' live on this one thread; disposing them lets My.Forms make new default instances.
+    ''' </summary>
+    Private Function StartUiThread() As Thread
+        Dim t As New Thread(
+            Sub()
+                SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                For Each job As Action In work.GetConsumingEnumerable()
+                    job()
+                Next
+            End Sub) With {.IsBackground = True}
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
     End Function
 
     Friend Function Forms() As Global.islamicDates.My.MyProject.MyForms
@@ -44,7 +62,8 @@ Public Module Harness
             IO.File.Copy(file, IO.Path.Combine(folder, "Data", IO.Path.GetFileName(file)))
         Next
         Dim failure As Exception = Nothing
-        Dim worker As New Thread(
+        Dim finished As New ManualResetEventSlim()
+        work.Add(
             Sub()
                 Environment.CurrentDirectory = folder
                 Try
@@ -55,11 +74,10 @@ Public Module Harness
                     For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
                         form.Dispose()
                     Next
+                    finished.Set()
                 End Try
             End Sub)
-        worker.SetApartmentState(ApartmentState.STA)
-        worker.Start()
-        worker.Join()
+        finished.Wait()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 End Module
