@@ -20,9 +20,9 @@ Public Class Form1
     ''' moves that condition as well as resizing boolConditions.
     ''' </summary>
     Public Const iFasts As Integer = 17
-    Public assumedDaysInMonth As Integer
-    Public christLowerDateLimit As Date
-    Public christUpperDateLimit As Date
+    Public assumedDaysInMonth As Integer = 30
+    Public christLowerDateLimit As Date = #7/18/0622#
+    Public christUpperDateLimit As Date = #12/26/2562#
     Public boolConditions As ArrayList
     Public msgConditions As ArrayList
     Public impDates As ArrayList
@@ -217,9 +217,13 @@ Public Class Form1
     Public Sub cDateChanged()
         If christ.Checked Then
             txtChristDate.ForeColor = Color.Black
-            ' Unparsable text throws here; only the arrow-button handlers catch it, and the Enter
-            ' and focus-loss paths do not.
-            Dim d As Date = Date.Parse(txtChristDate.Text)
+            ' Unparsable text turns the box red and leaves the date as it was, as the arrow-button
+            ' handlers do; the Enter and focus-loss paths reach it too.
+            Dim d As Date
+            If Not Date.TryParse(txtChristDate.Text, d) Then
+                txtChristDate.ForeColor = Color.Red
+                Exit Sub
+            End If
             Dim ts As TimeSpan = d - todayInSecular
             ' A date-only parse and todayInSecular are both at midnight, so TotalDays is whole:
             ' going from the 1st to the 5th gives 4.

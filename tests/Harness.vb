@@ -67,13 +67,16 @@ Public Module Harness
             Sub()
                 Environment.CurrentDirectory = folder
                 Try
-                    body()
+                    Try
+                        body()
+                    Finally
+                        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            form.Dispose()
+                        Next
+                    End Try
                 Catch ex As Exception
                     failure = ex
                 Finally
-                    For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-                        form.Dispose()
-                    Next
                     finished.Set()
                 End Try
             End Sub)
