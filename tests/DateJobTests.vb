@@ -98,7 +98,7 @@ Public Class DateJobTests
                 Assert.Equal(today.m & "|" & today.d & "|" & today.y & "|Test event|0", IO.File.ReadAllLines("Data/islamic-events.txt").Last())
                 f.radioExcelList.Checked = True
                 f.btnMonthEvents.PerformClick()
-                Dim sheet = CType(GetType(Form1).GetField("sheet", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Microsoft.Office.Interop.Excel.Worksheet)
+                Dim sheet = Harness.Sheet(f)
                 Assert.Contains("Test event", Enumerable.Range(2, 20).Select(Function(row) CStr(sheet.Range("C" & row).Value)))
                 add.btnDone.PerformClick()
                 Assert.False(add.Visible)

@@ -1,10 +1,6 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Public Class ExcelTests
-    Private Shared Function Sheet(f As Form1) As Excel.Worksheet
-        Return CType(GetType(Form1).GetField("sheet", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Excel.Worksheet)
-    End Function
-
     ''' <summary>
     ''' Starts the program, then puts it on March 2027 with the given Islamic date on March 1.
     ''' </summary>
@@ -24,7 +20,7 @@ Public Class ExcelTests
             Sub()
                 Dim f As Form1 = StartOnMarch1(9, 22, True)
                 f.btnMonth.PerformClick()
-                Dim s As Excel.Worksheet = Sheet(f)
+                Dim s As Excel.Worksheet = Harness.Sheet(f)
                 Assert.Equal({"3/10/2027", "Shawwal-1-1448*", " Eid al-Fitr", "=A2-$G$1"}, {s.Range("A2").Value, s.Range("B2").Value, s.Range("C2").Value, s.Range("D2").Value})
                 Assert.Equal(" 4-9 of Shawwal", s.Range("C4").Value)
                 Assert.Equal(" First Wednesday after 10th of month,  13, 14, or 15 of month", s.Range("C12").Value)
@@ -39,7 +35,7 @@ Public Class ExcelTests
             Sub()
                 Dim f As Form1 = StartOnMarch1(9, 22, False)
                 f.btnMonth.PerformClick()
-                Dim s As Excel.Worksheet = Sheet(f)
+                Dim s As Excel.Worksheet = Harness.Sheet(f)
                 Assert.Equal("Mar 10*" & vbLf & "Shawwal-1-1448" & vbLf & "Eid al-Fitr", s.Range("D3").Value)
                 Assert.Equal(Color.LightSalmon, s.Range("D3").Interior.Color)
                 Assert.Equal(Color.SpringGreen, s.Range("E3").Interior.Color)
@@ -56,10 +52,10 @@ Public Class ExcelTests
             Sub()
                 Dim f As Form1 = StartOnMarch1(8, 20, True)
                 f.btnMonth.PerformClick()
-                Assert.Equal(" Day of Shabaan", Sheet(f).Range("C2").Value)
+                Assert.Equal(" Day of Shabaan", Harness.Sheet(f).Range("C2").Value)
                 Harness.Forms().Form2.check2.Checked = False
                 f.btnMonth.PerformClick()
-                Assert.Equal(" Last Thursday of month", Sheet(f).Range("C2").Value)
+                Assert.Equal(" Last Thursday of month", Harness.Sheet(f).Range("C2").Value)
             End Sub)
     End Sub
 
@@ -69,7 +65,7 @@ Public Class ExcelTests
             Sub()
                 Dim f As Form1 = StartOnMarch1(9, 15, True)
                 f.btnMonthEvents.PerformClick()
-                Dim s As Excel.Worksheet = Sheet(f)
+                Dim s As Excel.Worksheet = Harness.Sheet(f)
                 Assert.Equal({"3/7/2027", "Ramadan-21-1448", "Martyrdom of Imam Ali"}, {s.Range("A2").Value, s.Range("B2").Value, s.Range("C2").Value})
                 Assert.Equal({"3/17/2027", "Shawwal-1-1448*", "Eid al-Fitr"}, {s.Range("A4").Value, s.Range("B4").Value, s.Range("C4").Value})
                 Assert.Null(s.Range("A5").Value)
@@ -82,7 +78,7 @@ Public Class ExcelTests
             Sub()
                 Dim f As Form1 = StartOnMarch1(9, 15, False)
                 f.btnMonthEvents.PerformClick()
-                Dim s As Excel.Worksheet = Sheet(f)
+                Dim s As Excel.Worksheet = Harness.Sheet(f)
                 Assert.Equal("Mar 7" & vbLf & "Ramadan-21-1448" & vbLf & "Martyrdom of Imam Ali", s.Range("A3").Value)
                 Assert.Equal(Color.LightSalmon, s.Range("A3").Interior.Color)
                 Assert.Equal(Color.SpringGreen, s.Range("G3").Interior.Color)

@@ -55,6 +55,13 @@ Public Module Harness
         Return f
     End Function
 
+    ''' <summary>
+    ''' The sheet that Form1 last wrote to, in the Excel stand-in.
+    ''' </summary>
+    Public Function Sheet(f As Form1) As Microsoft.Office.Interop.Excel.Worksheet
+        Return CType(GetType(Form1).GetField("sheet", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Microsoft.Office.Interop.Excel.Worksheet)
+    End Function
+
     Public Sub Run(body As Action)
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(IO.Path.Combine(folder, "Data"))

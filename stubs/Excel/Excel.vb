@@ -232,8 +232,8 @@ Public Class Range
     End Property
 
     Public ReadOnly Property Font As New Font(Me)
-    Public ReadOnly Property Interior As New Interior(Me)
-    Public ReadOnly Property Borders As New Borders(Me)
+    Public ReadOnly Property Interior As New RangePart(Me, Function(c) c.Fill, Sub(c, value) c.Fill = value)
+    Public ReadOnly Property Borders As New RangePart(Me, Function(c) c.BorderColor, Sub(c, value) c.BorderColor = value)
 
     ''' <summary>
     ''' Each cell of the range takes the border's weight, and its colour where one is given.
@@ -332,62 +332,43 @@ Public Class Range
     End Sub
 End Class
 
+''' <summary>
+''' One colour of a range's cells: the fill (Interior), the border (Borders) or the text (Font).
+''' </summary>
+Public Class RangePart
+    Protected ReadOnly Owner As Range
+    Private ReadOnly read As Func(Of Cell, Color)
+    Private ReadOnly write As Action(Of Cell, Color)
+
+    Public Sub New(owner As Range, read As Func(Of Cell, Color), write As Action(Of Cell, Color))
+        Me.Owner = owner
+        Me.read = read
+        Me.write = write
+    End Sub
+
+    Public Property Color As Color
+        Get
+            Return read(Owner.First())
+        End Get
+        Set(value As Color)
+            Owner.ForEachCell(Sub(c) write(c, value))
+        End Set
+    End Property
+End Class
+
 Public Class Font
-    Private ReadOnly owner As Range
+    Inherits RangePart
 
     Public Sub New(owner As Range)
-        Me.owner = owner
+        MyBase.New(owner, Function(c) c.FontColor, Sub(c, value) c.FontColor = value)
     End Sub
 
     Public Property Bold As Boolean
         Get
-            Return owner.First().Bold
+            Return Owner.First().Bold
         End Get
         Set(value As Boolean)
-            owner.ForEachCell(Sub(c) c.Bold = value)
-        End Set
-    End Property
-
-    Public Property Color As Color
-        Get
-            Return owner.First().FontColor
-        End Get
-        Set(value As Color)
-            owner.ForEachCell(Sub(c) c.FontColor = value)
-        End Set
-    End Property
-End Class
-
-Public Class Interior
-    Private ReadOnly owner As Range
-
-    Public Sub New(owner As Range)
-        Me.owner = owner
-    End Sub
-
-    Public Property Color As Color
-        Get
-            Return owner.First().Fill
-        End Get
-        Set(value As Color)
-            owner.ForEachCell(Sub(c) c.Fill = value)
-        End Set
-    End Property
-End Class
-
-Public Class Borders
-    Private ReadOnly owner As Range
-
-    Public Sub New(owner As Range)
-        Me.owner = owner
-    End Sub
-
-    Public Property Color As Color
-        Get
-            Return owner.First().BorderColor
-        End Get
-        Set(value As Color)
-            owner.ForEachCell(Sub(c) c.BorderColor = value)
+            Owner.ForEachCell(Sub(c) c.Bold = value)
         End Set
     End Property
 End Class
