@@ -80,6 +80,10 @@ Public Module Harness
                         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
                             form.Dispose()
                         Next
+                        ' Default instances that were made but never shown are not open forms.
+                        Forms().Form1 = Nothing
+                        Forms().Form2 = Nothing
+                        Forms().Form3 = Nothing
                     End Try
                 Catch ex As Exception
                     failure = ex
