@@ -92,8 +92,8 @@ Public Class islamicDate
     End Sub
 
     ''' <summary>
-    ''' Carries whole 30-day months until d is in 1..30, then wraps the month across one year
-    ''' boundary. Example: Rajab 25 plus 10 gives d=35, so d=5 in Shabaan.
+    ''' Carries whole 30-day months until d is in 1..30, then whole 12-month years until m is in
+    ''' 1..12. Example: Rajab 25 plus 10 gives d=35, so d=5 in Shabaan.
     ''' </summary>
     Public Sub fixDate(ByVal isAdding As Boolean)
         Dim maxDays As Integer = 30
@@ -103,10 +103,10 @@ Public Class islamicDate
                 m += 1
             End While
 
-            If m > 12 Then
-                m = 1
+            While m > 12
+                m -= 12
                 y += 1
-            End If
+            End While
 
         Else
             While d < 1
@@ -116,10 +116,10 @@ Public Class islamicDate
 
             ' Example: Muharram 3 minus 5 gives d=-2, so d=28, m=0 becomes 12 and the year drops
             ' by one.
-            If m < 1 Then
-                m = 12
+            While m < 1
+                m += 12
                 y -= 1
-            End If
+            End While
 
         End If
     End Sub
