@@ -89,7 +89,8 @@ Public Class Form3
         builData += comboiMonth.SelectedIndex.ToString() + "|"
         builData += numiDate.Value.ToString() + "|"
         builData += numiYear.Value.ToString() + "|"
-        builData += TextBox1.Text + "|"
+        ' A "|" in the text would split it into extra fields, so it is written as "/".
+        builData += TextBox1.Text.Replace("|", "/") + "|"
         ' The radios share a group, so exactly one of "0" (sad) or "1" (happy) is written.
         If radioBad.Checked Then
             builData += "0"
