@@ -58,7 +58,8 @@ Public Class Form1
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Threading.Thread.Sleep(200)
-        WebBrowser1.Navigate("http://www.muslimphilosophy.com/ip/hijri.htm")
+        ' The browser belongs to the form's thread, so the navigation is handed to that thread.
+        Me.Invoke(New MethodInvoker(Sub() WebBrowser1.Navigate("http://www.muslimphilosophy.com/ip/hijri.htm")))
     End Sub
 
     ''' <summary>
