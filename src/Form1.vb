@@ -1136,8 +1136,12 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        ' Unparsable text throws here with no handler.
-        Dim d As Date = Date.Parse(txtChristDate.Text)
+        ' Unparsable text turns the box red and leaves the date as it was, as in cDateChanged.
+        Dim d As Date
+        If Not Date.TryParse(txtChristDate.Text, d) Then
+            txtChristDate.ForeColor = Color.Red
+            Exit Sub
+        End If
         setIslamicDate(d.Month(), d.Day(), d.Year())
         reCalculateFirsts()
     End Sub

@@ -47,6 +47,7 @@ Public Class DateJobTests
                 f.btnAddSec.PerformClick()
                 Assert.Equal(Color.Red, f.txtChristDate.ForeColor)
                 f.cDateChanged()
+                f.Button1.PerformClick()
                 Assert.Equal(Color.Red, f.txtChristDate.ForeColor)
                 Assert.Equal(Date.Today, f.todayInSecular)
             End Sub)
