@@ -344,7 +344,7 @@ Public Class Form1
         Next
         Try
             If System.IO.File.Exists(islamicEventsFileName) Then
-                Dim myIO As New System.IO.StreamReader(islamicEventsFileName)
+                Using myIO As New System.IO.StreamReader(islamicEventsFileName)
                 Dim s As String
                 Dim arr() As String
                 Dim datDate As islamicDate
@@ -360,7 +360,7 @@ Public Class Form1
                     Me.impDates.Add(datDate)
 
                 End While
-                myIO.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("Could not load events from data file." + vbCr + ex.Message)
