@@ -326,6 +326,7 @@ Public Class Form1
     End Sub
 
     Public Sub loadAllImportantDates()
+        Dim oldConditions As ArrayList = boolConditions
         boolConditions = New ArrayList
         msgConditions = New ArrayList
         impDates = New ArrayList
@@ -336,11 +337,11 @@ Public Class Form1
         getCurrentDateFile()
         setToolTip()
         Dim i As Integer = 0
-        ' Adds iFasts + 1 = 18 flags, all True, at indexes 0-17. checkFasting consults them only
-        ' for conditions 0, 1, 2, 6, 8, 15 and 16; the other conditions apply whatever their flag
-        ' holds.
+        ' Adds iFasts + 1 = 18 flags at indexes 0-17, all True on the first load; a reload keeps the
+        ' flags Form2 set, so they still match its boxes. checkFasting consults them only for
+        ' conditions 0, 1, 2, 6, 8, 15 and 16; the other conditions apply whatever their flag holds.
         For i = 0 To iFasts
-            Me.boolConditions.Add(True)
+            Me.boolConditions.Add(If(oldConditions Is Nothing, True, oldConditions(i)))
         Next
         Try
             If System.IO.File.Exists(islamicEventsFileName) Then

@@ -56,6 +56,9 @@ Public Class ExcelTests
                 Harness.Forms().Form2.check2.Checked = False
                 f.btnMonth.PerformClick()
                 Assert.Equal(" Last Thursday of month", Harness.Sheet(f).Range("C2").Value)
+                f.comboEventsFile.SelectedIndex = f.comboEventsFile.Items.IndexOf("islamic-events (default).txt")
+                f.btnMonth.PerformClick()
+                Assert.Equal(" Last Thursday of month", Harness.Sheet(f).Range("C2").Value)
             End Sub)
     End Sub
 
