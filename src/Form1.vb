@@ -611,6 +611,7 @@ Public Class Form1
         Dim tempMonthS As Integer = thisIslamicDate.m
         Dim startMonthI As Integer = todayInSecular.Month
         Dim tempMonthI As Integer = todayInIslamic.m
+        Me.madeNewMonthEntry = False
         While (startMonthS = startMonthI)
             ' In list mode each matching event gets its own row. In calendar mode a later event on
             ' the same day replaces the earlier cell, and this path never adds to extraRows.

@@ -26,6 +26,12 @@ Public Class ExcelTests
                 Assert.Equal(" First Wednesday after 10th of month,  13, 14, or 15 of month", s.Range("C12").Value)
                 Assert.Null(s.Range("D13").Value)
                 Assert.Equal("Note:", s.Range("A14").Value)
+                f.todayInIslamic = New islamicDate(7, 1, 1448)
+                f.reCalculateFirsts()
+                f.btnMonthEvents.PerformClick()
+                s = Harness.Sheet(f)
+                Assert.Equal("Isra and Mi'raj", s.Range("C2").Value)
+                Assert.Null(s.Range("A4").Value)
             End Sub)
     End Sub
 
