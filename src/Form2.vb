@@ -8,27 +8,19 @@ Public Class Form2
     End Sub
 
     Private Sub check1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles check1.CheckedChanged
-        Dim chk As CheckBox = sender
-        updateCondition(15, chk)
-        sender = chk
+        updateCondition(15, sender)
     End Sub
 
     Private Sub check2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles check2.CheckedChanged
-        Dim chk As CheckBox = sender
-        updateCondition(2, chk)
-        sender = chk
+        updateCondition(2, sender)
     End Sub
 
     Private Sub check6_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles check6.CheckedChanged
-        Dim chk As CheckBox = sender
-        updateCondition(6, chk)
-        sender = chk
+        updateCondition(6, sender)
     End Sub
 
     Private Sub check8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles check8.CheckedChanged
-        Dim chk As CheckBox = sender
-        updateCondition(8, chk)
-        sender = chk
+        updateCondition(8, sender)
     End Sub
 
     ''' <summary>
