@@ -15,10 +15,6 @@ Public Class Form1
     ''' </summary>
     Public strTodayInIslamic As String
     Public strWebsiteTodayInIslamic As String
-    ''' <summary>
-    ''' Also used as the day number in the Eid Milad al-Nabi check (17 of month 3), so changing it
-    ''' moves that condition as well as resizing boolConditions.
-    ''' </summary>
     Public Const iFasts As Integer = 17
     Public assumedDaysInMonth As Integer = 30
     Public christLowerDateLimit As Date = #7/18/0622#
@@ -521,7 +517,7 @@ Public Class Form1
                 End If
             End If
             j = 9
-            If thisIslamicDate.d = Me.iFasts And thisIslamicDate.m = 3 Then ' Eid Milad al-Nabi
+            If thisIslamicDate.d = 17 And thisIslamicDate.m = 3 Then ' Eid Milad al-Nabi
                 Me.addFastingDate(hasAlreadyBeenMarked, j)
                 startIdx += 1
                 hasAlreadyBeenMarked = True
