@@ -727,17 +727,16 @@ Public Class Form1
     End Sub
 
     Public Function getTodayInIslamFromTxtBox() As islamicDate
-        Dim t As String = ""
-        Dim mm As String = ""
-        Dim d As String = ""
-        Dim y As Integer = 1
+        Dim year As String = ""
+        Dim day As String = ""
+        Dim month As String = ""
         Try
             ' Expects "day-month name-year". The day is the text before the first hyphen and the
             ' year is the text after the last hyphen, so a month name containing hyphens stays
-            ' whole: "5-Jamadi al-Awwal-1435" gives mm "5", d "Jamadi al-Awwal", t "1435".
-            mm = strTodayInIslamic.Substring(0, strTodayInIslamic.IndexOf("-"))
-            t = strTodayInIslamic.Substring(strTodayInIslamic.LastIndexOf("-") + 1)
-            d = strTodayInIslamic.Substring(strTodayInIslamic.IndexOf("-") + 1, strTodayInIslamic.LastIndexOf("-") - strTodayInIslamic.IndexOf("-") - 1)
+            ' whole: "5-Jamadi al-Awwal-1435" gives day "5", month "Jamadi al-Awwal", year "1435".
+            day = strTodayInIslamic.Substring(0, strTodayInIslamic.IndexOf("-"))
+            year = strTodayInIslamic.Substring(strTodayInIslamic.LastIndexOf("-") + 1)
+            month = strTodayInIslamic.Substring(strTodayInIslamic.IndexOf("-") + 1, strTodayInIslamic.LastIndexOf("-") - strTodayInIslamic.IndexOf("-") - 1)
         Catch ex As Exception
             ' On a parse failure the page load is started again unless it is already running. The
             ' CInt calls below still run on the empty strings and throw to the caller.
@@ -745,8 +744,7 @@ Public Class Form1
                 BackgroundWorker1.RunWorkerAsync()
             End If
         End Try
-        Dim i As New islamicDate(d, CInt(mm), CInt(t), Nothing)
-        Return i
+        Return New islamicDate(month, CInt(day), CInt(year), Nothing)
     End Function
 
     ''' <summary>
