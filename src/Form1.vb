@@ -438,15 +438,13 @@ Public Class Form1
         ' data ends at row 3; extraRows (1 here) tells setupExcelListFormat how many trailing rows
         ' to drop.
         Dim startIdx As Integer = 1
-        Dim startMonthS As Integer = todayInSecular.Month
-        Dim tempMonthS As Integer = thisIslamicDate.m
-        Dim startMonthI As Integer = todayInSecular.Month
-        Dim tempMonthI As Integer = todayInIslamic.m
+        Dim thisSecularMonth As Integer = todayInSecular.Month
+        Dim startSecularMonth As Integer = todayInSecular.Month
         Me.madeNewMonthEntry = False
-        ' startMonthI stays fixed at todayInSecular's month, and firstInSecular is the 1st of that
-        ' month after getToday or reCalculateFirsts, so the walk covers that Gregorian month. The
-        ' Islamic date advances alongside and may cross into the next Islamic month.
-        While (startMonthS = startMonthI)
+        ' startSecularMonth stays fixed at todayInSecular's month, and firstInSecular is the 1st of
+        ' that month after getToday or reCalculateFirsts, so the walk covers that Gregorian month.
+        ' The Islamic date advances alongside and may cross into the next Islamic month.
+        While (thisSecularMonth = startSecularMonth)
             Dim hasAlreadyBeenMarked As Boolean = False
             Dim j As Integer = 0
             Dim i As Integer
@@ -590,7 +588,7 @@ Public Class Form1
             ' month.
             thisSecularDate = thisSecularDate.AddDays(1)
             thisIslamicDate.addDays(1)
-            startMonthS = thisSecularDate.Month
+            thisSecularMonth = thisSecularDate.Month
         End While
         If Me.formatType = 1 Then
             Me.setupExcelListFormat(startIdx)
@@ -603,12 +601,10 @@ Public Class Form1
         thisSecularDate = firstInSecular
         thisIslamicDate = New islamicDate(firstInIslamic.m, firstInIslamic.d, firstInIslamic.y)
         Dim startIdx As Integer = 1
-        Dim startMonthS As Integer = todayInSecular.Month
-        Dim tempMonthS As Integer = thisIslamicDate.m
-        Dim startMonthI As Integer = todayInSecular.Month
-        Dim tempMonthI As Integer = todayInIslamic.m
+        Dim thisSecularMonth As Integer = todayInSecular.Month
+        Dim startSecularMonth As Integer = todayInSecular.Month
         Me.madeNewMonthEntry = False
-        While (startMonthS = startMonthI)
+        While (thisSecularMonth = startSecularMonth)
             ' In list mode each matching event gets its own row. In calendar mode a later event on
             ' the same day replaces the earlier cell, and this path never adds to extraRows.
             For i = 0 To Me.impDates.Count - 1
@@ -620,7 +616,7 @@ Public Class Form1
             Next
             thisSecularDate = thisSecularDate.AddDays(1)
             thisIslamicDate.addDays(1)
-            startMonthS = thisSecularDate.Month
+            thisSecularMonth = thisSecularDate.Month
         End While
         If Me.formatType = 1 Then
             Me.setupExcelListFormat(startIdx)
