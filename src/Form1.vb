@@ -815,7 +815,7 @@ Public Class Form1
             sheet.Range("F1").Value = "Fri"
             sheet.Range("G1").Value = "Sat"
             ' A1:G7 frames the header row and up to six week rows. Columns A-G are Sunday to
-            ' Saturday, matching DayOfWeek 0-6 through getRowLetter.
+            ' Saturday, matching DayOfWeek 0-6 through getColumnLetter.
             With sheet.Range("A1:G7")
                 .Font.Bold = True
                 .BorderAround(Excel.XlLineStyle.xlContinuous, _
@@ -897,9 +897,9 @@ Public Class Form1
         Dim s As String = ""
         Dim a As Integer = 2
         Do While tempMon = d.Month
-            s = getRowLetter(d.DayOfWeek)
+            s = getColumnLetter(d.DayOfWeek)
             Try
-                Dim r As Excel.Range = sheet.Range(getRowLetter(d.DayOfWeek) + a.ToString)
+                Dim r As Excel.Range = sheet.Range(getColumnLetter(d.DayOfWeek) + a.ToString)
                 Dim strMessage As String = Me.excelDays(d.Day()).message
                 With r
                     ' Text format keeps Excel from turning "Mar 5" plus the message into a date or
@@ -975,7 +975,7 @@ Public Class Form1
         End If
     End Sub
 
-    Public Function getRowLetter(ByVal i As Integer)
+    Public Function getColumnLetter(ByVal i As Integer)
         ' Maps DayOfWeek 0-6 (Sunday to Saturday) to columns A-G; DayOfWeek yields no other value,
         ' so "Z" is not reached from setupExcelCalenderFormat.
         If i = 0 Then
