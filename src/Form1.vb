@@ -36,7 +36,7 @@ Public Class Form1
     Public dataFileName As String = "Data/data.txt"
     Public islamicEventsFileName As String
 
-    Private Sub Form1_Load1(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim s As String
         For Each s In System.IO.Directory.GetFiles("Data")
             ' Keeps only the file name; comboEventsFile_SelectedIndexChanged puts "Data/" back in
